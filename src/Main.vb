@@ -26,6 +26,8 @@ Public Class Main
         On Error Resume Next
         ' Dir returns "" when the input file is not found.
         If Dir(InPath) = "" Or OutPath = "" Then MsgBox("请选择输入及输出词库的路径！") : Exit Sub
+        ' A list that can't be read or written stops the conversion and says why.
+        On Error GoTo Failed
         ' Code page 0 reads the old list in the system's default ANSI code page.
         Dim SR As New IO.StreamReader(InPath, System.Text.Encoding.GetEncoding(0))
         Dim Str As String
@@ -39,6 +41,11 @@ Public Class Main
         SR.Close()
         SW.Close()
         MsgBox("转换成功！")
+        Exit Sub
+Failed:
+        If SR IsNot Nothing Then SR.Close()
+        If SW IsNot Nothing Then SW.Close()
+        MsgBox("转换失败：" & Err.Description)
     End Sub
 
     ''' <summary>

@@ -1,16 +1,20 @@
 Public Class MainTests
     Private Answered As Boolean
+    Private Said As String
 
     ' Answers the next modal window as a user would: types Path into the file name box and
-    ' presses Open or Save, or closes the window when Path is Nothing.
+    ' presses Open or Save, or closes the window when Path is Nothing. Said keeps the text of
+    ' a message box (Mono's own form holds it in msgbox_text).
     Private Sub Answer(ByVal Path As String)
         Answered = False
+        Said = Nothing
         Dim T As New Timer With {.Interval = 200}
         AddHandler T.Tick, Sub()
                                For Each F As Form In Application.OpenForms
                                    If F.Modal Then
                                        T.Stop()
                                        Answered = True
+                                       Said = TryCast(F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(F), String)
                                        If Path Is Nothing Then
                                            F.Close()
                                        Else
@@ -79,7 +83,7 @@ Public Class MainTests
             File.WriteAllText(F.OutPath, "an older and longer list, to be replaced")
             Answer(Nothing)
             F.Btn3.PerformClick()
-            Assert.True(Answered)
+            Assert.Equal("转换成功！", Said)
             Dim Bytes As Byte() = File.ReadAllBytes(F.OutPath)
             Assert.Equal(New Byte() {&HFF, &HFE}, Bytes.Take(2))
             Assert.Equal("cat 「ˈkæt」" & Environment.NewLine & "thing 「θIŋ」" & Environment.NewLine, Encoding.Unicode.GetString(Bytes, 2, Bytes.Length - 2))
@@ -89,12 +93,25 @@ Public Class MainTests
             F.OutPath = Path.Combine(Dir, "none.voc")
             Answer(Nothing)
             F.Btn3.PerformClick()
-            Assert.True(Answered)
+            Assert.Equal("请选择输入及输出词库的路径！", Said)
             F.InPath = Path.Combine(Dir, "old.voc")
             F.OutPath = Nothing
             Answer(Nothing)
             F.Btn3.PerformClick()
             Assert.True(Answered)
+            Assert.Equal(2, Directory.GetFiles(Dir).Length)
+
+            ' A list that can't be written or read is reported as a failure, not as success.
+            F.OutPath = Path.Combine(Dir, "no folder", "new.voc")
+            Answer(Nothing)
+            F.Btn3.PerformClick()
+            Assert.StartsWith("转换失败：", Said)
+            F.OutPath = Path.Combine(Dir, "other.voc")
+            Using Lock As New FileStream(F.InPath, FileMode.Open, FileAccess.Read, FileShare.None)
+                Answer(Nothing)
+                F.Btn3.PerformClick()
+            End Using
+            Assert.StartsWith("转换失败：", Said)
             Assert.Equal(2, Directory.GetFiles(Dir).Length)
         End Using
     End Sub
